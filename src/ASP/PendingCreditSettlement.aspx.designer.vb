@@ -7,6 +7,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class collection_pendingcreditsettlement_aspx
         Inherits Global.Collection_PendingCreditSettlement
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared initialized As Boolean
         Private Shared stringResource As Object
@@ -1119,7 +1120,7 @@ Namespace ASP
             div.TemplateControl = Me
             DirectCast(div, IAttributeAccessor).SetAttribute("class", "LGShadow")
             div.ID = "dgTransactData"
-            DirectCast(div, IAttributeAccessor).SetAttribute("style", "width: 99%; overflow: auto; margin-top: 5px; margin-top: 16px; margin-left: 8px;")
+            DirectCast(div, IAttributeAccessor).SetAttribute("style", "width: 99%; overflow: auto; margin-top: 16px; margin-left: 8px;")
             Dim parser As IParserAccessor = div
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(17732, 375, True))
             Dim customerFetchInput As HtmlInputText = Me.BuildTxtCustomerFetch()

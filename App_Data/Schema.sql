@@ -1,0 +1,3 @@
+-- The database the page reads and writes (SQLite). run.sh creates App_Data/CAS.db from it.
+CREATE TABLE HOSPITAL_SETTINGS (HOSPITAL_DECIMAL INTEGER NOT NULL);
+INSERT INTO HOSPITAL_SETTINGS (HOSPITAL_DECIMAL) VALUES (2);

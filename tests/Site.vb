@@ -1,0 +1,63 @@
+Imports System.IO
+Imports System.Net.Http
+Imports System.Threading
+Imports Mono.Data.Sqlite
+Imports Xunit
+
+''' <summary>
+''' The site in its real host (serve.sh: nginx in front of fastcgi-mono-server4) on its own port, with its
+''' own root (this repository's web.config and bin/) and so its own database; stopped after the tests.
+''' </summary>
+Public Class Site
+    Implements IDisposable
+
+    Public Const Address As String = "http://127.0.0.1:18080"
+    Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "site-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly server As Process
+
+    Public Sub New()
+        Dim repo = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+        Directory.CreateDirectory(Path.Combine(root, "bin"))
+        File.Copy(Path.Combine(repo, "web.config"), Path.Combine(root, "web.config"))
+        For Each dll In Directory.GetFiles(Path.Combine(repo, "bin"))
+            File.Copy(dll, Path.Combine(root, "bin", Path.GetFileName(dll)))
+        Next
+        server = Process.Start(New ProcessStartInfo("bash", $"-c ""exec '{repo}/serve.sh' '{root}' 18080 > '{root}/serve.log' 2>&1""") With {.UseShellExecute = False})
+        Using client As New HttpClient
+            For attempt = 1 To 180
+                Try
+                    If client.GetAsync(Address & "/SignIn.aspx").Result.IsSuccessStatusCode Then Return
+                Catch ex As AggregateException
+                End Try
+                If server.HasExited Then Exit For
+                Thread.Sleep(500)
+            Next
+        End Using
+        Throw New Exception("The site did not start: " & File.ReadAllText(Path.Combine(root, "serve.log")))
+    End Sub
+
+    ''' <summary>Runs SQL against the site's database and returns what it selects.</summary>
+    Public Function Sql(text As String, ParamArray args() As Object) As DataTable
+        Using connection As New SqliteConnection("Data Source=" & Path.Combine(root, "App_Data", "CAS.db")),
+              command As New SqliteCommand(text, connection), adapter As New SqliteDataAdapter(command)
+            For Each arg In args
+                command.Parameters.Add(New SqliteParameter With {.Value = arg})
+            Next
+            Dim table As New DataTable
+            adapter.Fill(table)
+            Return table
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Process.Start("kill", server.Id.ToString()).WaitForExit()
+        server.WaitForExit(30000)
+        Directory.Delete(root, True)
+    End Sub
+
+End Class
+
+<CollectionDefinition("Site")>
+Public Class SiteCollection
+    Implements ICollectionFixture(Of Site)
+End Class
