@@ -36,6 +36,25 @@ Public Class Site
         Throw New Exception("The site did not start: " & File.ReadAllText(Path.Combine(root, "serve.log")))
     End Sub
 
+    ''' <summary>
+    ''' The data the tests start from: customer CU1's bills of two patients (one bill settled), and a bill of
+    ''' another customer.
+    ''' </summary>
+    Private Const Seed As String =
+        "DELETE FROM CREDIT_BILL; DELETE FROM CUSTOMER; DELETE FROM PATIENT;" &
+        "INSERT INTO PATIENT VALUES ('AB00000012', 'Asha Menon'), ('AB00000034', 'Binu Thomas'), ('CD00000056', 'Chitra Nair');" &
+        "INSERT INTO CUSTOMER VALUES ('CU1', 'Star Health'), ('CU2', 'Care Corp');" &
+        "INSERT INTO CREDIT_BILL (BILL_SLNO, BILLNO, TYPE, BILL_DATE, PT_NO, CU_CODE, IP_NO, Cn_code, CREDIT, BALANCE, SalesCr, CessCr, APPROVALDATFRM, APPROVALDATTO, APPROVALNO) VALUES " &
+        "(1, 'B101', 'OPR', '2026-11-05', 'AB00000012', 'CU1', NULL, 'CN1', 1000, 800, 50, 10, '2026-11-01', '2026-11-30', 'AP77')," &
+        "(2, 'B102', 'PBL', '2026-12-02', 'AB00000012', 'CU1', NULL, NULL, 500, 500, 0, 0, NULL, NULL, NULL)," &
+        "(3, 'B103', 'IPC', '2026-12-10', 'AB00000012', 'CU1', 'IP9', NULL, 400, 0, 0, 0, NULL, NULL, NULL)," &
+        "(4, 'B201', 'IPC', '2026-11-20', 'AB00000034', 'CU1', 'IP4', NULL, 700, 700, 0, 0, '2026-11-15', '2026-12-15', 'AP88')," &
+        "(5, 'B301', 'BIL', '2026-12-05', 'CD00000056', 'CU2', NULL, NULL, 300, 300, 0, 0, NULL, NULL, NULL);"
+
+    Public Sub Reset()
+        Sql(Seed)
+    End Sub
+
     ''' <summary>Runs SQL against the site's database and returns what it selects.</summary>
     Public Function Sql(text As String, ParamArray args() As Object) As DataTable
         Using connection As New SqliteConnection("Data Source=" & Path.Combine(root, "App_Data", "CAS.db")),

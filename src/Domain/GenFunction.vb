@@ -1,4 +1,5 @@
 Imports System.Configuration
+Imports System.Globalization
 Imports System.Web
 
 Namespace Cylaza.Mediware.CAS.Domain
@@ -13,8 +14,9 @@ Namespace Cylaza.Mediware.CAS.Domain
             End If
         End Sub
 
+        ''' <summary>Parses text exactly in format (invariant culture) into value; False when it does not fit.</summary>
         Public Function ConvertToDate(text As String, ByRef value As Date, format As String) As Boolean
-            Throw New NotImplementedException()
+            Return Date.TryParseExact(text, format, CultureInfo.InvariantCulture, DateTimeStyles.None, value)
         End Function
 
         Public Function GetClientIPAddress() As String
