@@ -9,7 +9,8 @@ port=${2:-8080}
 mkdir -p "$root/App_Data"
 [ -f "$root/App_Data/CAS.db" ] || sqlite3 "$root/App_Data/CAS.db" < "$here/App_Data/Schema.sql"
 run=$(mktemp -d)
-mkdir "$run/tmp"
+mkdir -m 1777 "$run/tmp"
+chmod 755 "$run"  # nginx workers may run as another user, and keep large bodies in tmp
 ln -s "$root" "$run/site"
 sed -e "s/:8080;/:$port;/" -e "s/:9080;/:$((port + 1000));/" "$here/nginx.conf" > "$run/nginx.conf"
 trap 'kill $(jobs -p) 2>/dev/null; wait; rm -rf "$run"' EXIT
