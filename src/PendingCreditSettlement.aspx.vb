@@ -214,7 +214,8 @@ Public Class Collection_PendingCreditSettlement
                 Dim hdnBilldate As New HtmlInputHidden
                 hdnToketno.Value = e.CommandArgument
                 hdnBillNoBmc.Value = hdnToketno.Value
-                hdnBilldate.Value = CType(grCreditData.Rows(0).FindControl("hdnBillDate"), HtmlInputHidden).Value
+                Dim clickedRow As GridViewRow = CType(e.CommandSource, Control).NamingContainer
+                hdnBilldate.Value = CType(clickedRow.FindControl("hdnBillDate"), HtmlInputHidden).Value
 
                 Dim hdnptno As New HtmlInputHidden
                 Dim hdnpatName As New HtmlInputHidden
@@ -225,13 +226,13 @@ Public Class Collection_PendingCreditSettlement
                 Dim hdnApprovlNo As New HtmlInputHidden
 
 
-                hdnptno.Value = CType(grCreditData.Rows(0).FindControl("hdnptno"), HtmlInputHidden).Value
-                hdnpatName.Value = CType(grCreditData.Rows(0).FindControl("hdnpatName"), HtmlInputHidden).Value
-                hdncrdtAmt.Value = CType(grCreditData.Rows(0).FindControl("hdncrdtAmt"), HtmlInputHidden).Value
-                hdnBalncAmt.Value = CType(grCreditData.Rows(0).FindControl("hdnBalncAmt"), HtmlInputHidden).Value
-                hdnApprvlfrm.Value = CType(grCreditData.Rows(0).FindControl("hdnApprvlfrm"), HtmlInputHidden).Value
-                hdnApprvTo.Value = CType(grCreditData.Rows(0).FindControl("hdnApprvTo"), HtmlInputHidden).Value
-                hdnApprovlNo.Value = CType(grCreditData.Rows(0).FindControl("hdnApprovlNo"), HtmlInputHidden).Value
+                hdnptno.Value = CType(clickedRow.FindControl("hdnptno"), HtmlInputHidden).Value
+                hdnpatName.Value = CType(clickedRow.FindControl("hdnpatName"), HtmlInputHidden).Value
+                hdncrdtAmt.Value = CType(clickedRow.FindControl("hdncrdtAmt"), HtmlInputHidden).Value
+                hdnBalncAmt.Value = CType(clickedRow.FindControl("hdnBalncAmt"), HtmlInputHidden).Value
+                hdnApprvlfrm.Value = CType(clickedRow.FindControl("hdnApprvlfrm"), HtmlInputHidden).Value
+                hdnApprvTo.Value = CType(clickedRow.FindControl("hdnApprvTo"), HtmlInputHidden).Value
+                hdnApprovlNo.Value = CType(clickedRow.FindControl("hdnApprovlNo"), HtmlInputHidden).Value
                 Dim TokenNo As String
                 TokenNo = e.CommandArgument
                 If txtFDate.Value <> "" Then

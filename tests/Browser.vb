@@ -26,6 +26,19 @@ Public Class Browser
         Open(client.PostAsync(signInUrl, form).Result.Headers.Location.OriginalString)
     End Sub
 
+    ''' <summary>Fills the search bar as given and presses Search; the bill numbers listed.</summary>
+    Public Function Search(Optional patientNo As String = "", Optional customer As String = "", Optional fromDate As String = "",
+                           Optional toDate As String = "", Optional billType As String = "ALL") As String()
+        Fields("txtSearchPatientID") = patientNo
+        Fields("txtCustomer") = customer
+        Fields("hidCustName") = customer
+        Fields("txtFDate") = fromDate
+        Fields("txtTDate") = toDate
+        Fields("drpBIlltype") = billType
+        PostBack("btnSearch")
+        Return Rows("grCreditData").Select(Function(cells) cells(6)).ToArray()
+    End Function
+
     ''' <summary>What __doPostBack(target, '') sends: a button of type "button".</summary>
     Public Sub PostBack(target As String)
         Fields("__EVENTTARGET") = target

@@ -12,21 +12,9 @@ Public Class SearchTests
         browser.SignIn()
     End Sub
 
-    Private Function Search(Optional patientNo As String = "", Optional customer As String = "", Optional fromDate As String = "",
-                            Optional toDate As String = "", Optional billType As String = "ALL") As String()
-        browser.Fields("txtSearchPatientID") = patientNo
-        browser.Fields("txtCustomer") = customer
-        browser.Fields("hidCustName") = customer
-        browser.Fields("txtFDate") = fromDate
-        browser.Fields("txtTDate") = toDate
-        browser.Fields("drpBIlltype") = billType
-        browser.PostBack("btnSearch")
-        Return browser.Rows("grCreditData").Select(Function(cells) cells(6)).ToArray()
-    End Function
-
     <Fact>
     Public Sub SearchByAShortPatientNumberListsThatPatientsBillsWithABalanceAndLocksTheFilters()
-        Assert.Equal({"B101", "B102"}, Search(patientNo:="ab12"))
+        Assert.Equal({"B101", "B102"}, browser.Search(patientNo:="ab12"))
 
         Assert.Equal("AB00000012", browser.Tag("txtSearchPatientID")("value"))
         For Each box In {"txtSearchPatientID", "txtFDate", "txtTDate", "txtCustomer", "drpBIlltype", "txtBillNo"}
@@ -36,13 +24,13 @@ Public Class SearchTests
 
     <Fact>
     Public Sub SearchByCustomerCodeListsThatCustomersBillsOfBothPatients()
-        Assert.Equal({"B101", "B201", "B102"}, Search(customer:="CU1"))
+        Assert.Equal({"B101", "B201", "B102"}, browser.Search(customer:="CU1"))
         Assert.Equal({"AB00000012", "AB00000034", "AB00000012"}, browser.Rows("grCreditData").Select(Function(cells) cells(1)))
     End Sub
 
     <Fact>
     Public Sub ClearEmptiesAndUnlocksTheFiltersAndTheList()
-        Search(patientNo:="ab12", fromDate:="01/11/2026")
+        browser.Search(patientNo:="ab12", fromDate:="01/11/2026")
 
         browser.PostBack("btnClear")
 
@@ -70,7 +58,7 @@ Public Class SearchTests
     <InlineData("ab12", "02/12/2026", "01/12/2026", "From Date Cannot Be Greater Than To Date")>
     <InlineData("zz99", "", "", "No Data Found")>
     Public Sub ASearchThatCannotRunSaysWhy(patientNo As String, fromDate As String, toDate As String, message As String)
-        Assert.Empty(Search(patientNo:=patientNo, fromDate:=fromDate, toDate:=toDate))
+        Assert.Empty(browser.Search(patientNo:=patientNo, fromDate:=fromDate, toDate:=toDate))
         Assert.Equal({message}, browser.Messages())
     End Sub
 
@@ -80,7 +68,7 @@ Public Class SearchTests
     <InlineData("20/11/2026", "20/11/2026", "ALL", "B201")>
     <InlineData("", "", "PBL", "B102")>
     Public Sub TheDateRangeAndTheBillTypeNarrowTheList(fromDate As String, toDate As String, billType As String, bills As String)
-        Assert.Equal(bills.Split(","c), Search(customer:="CU1", fromDate:=fromDate, toDate:=toDate, billType:=billType))
+        Assert.Equal(bills.Split(","c), browser.Search(customer:="CU1", fromDate:=fromDate, toDate:=toDate, billType:=billType))
     End Sub
 
 End Class

@@ -37,11 +37,12 @@ Public Class Site
     End Sub
 
     ''' <summary>
-    ''' The data the tests start from: customer CU1's bills of two patients (one bill settled), and a bill of
-    ''' another customer.
+    ''' The data the tests start from: customer CU1's bills of two patients (one bill settled) and their
+    ''' advances, a bill of another customer's patient with no advance, and 3 decimal places.
     ''' </summary>
     Private Const Seed As String =
-        "DELETE FROM CREDIT_BILL; DELETE FROM CUSTOMER; DELETE FROM PATIENT;" &
+        "DELETE FROM OP_ADVANCE; DELETE FROM CREDIT_BILL; DELETE FROM CUSTOMER; DELETE FROM PATIENT;" &
+        "UPDATE HOSPITAL_SETTINGS SET HOSPITAL_DECIMAL = 3;" &
         "INSERT INTO PATIENT VALUES ('AB00000012', 'Asha Menon'), ('AB00000034', 'Binu Thomas'), ('CD00000056', 'Chitra Nair');" &
         "INSERT INTO CUSTOMER VALUES ('CU1', 'Star Health'), ('CU2', 'Care Corp');" &
         "INSERT INTO CREDIT_BILL (BILL_SLNO, BILLNO, TYPE, BILL_DATE, PT_NO, CU_CODE, IP_NO, Cn_code, CREDIT, BALANCE, SalesCr, CessCr, APPROVALDATFRM, APPROVALDATTO, APPROVALNO) VALUES " &
@@ -49,7 +50,9 @@ Public Class Site
         "(2, 'B102', 'PBL', '2026-12-02', 'AB00000012', 'CU1', NULL, NULL, 500, 500, 0, 0, NULL, NULL, NULL)," &
         "(3, 'B103', 'IPC', '2026-12-10', 'AB00000012', 'CU1', 'IP9', NULL, 400, 0, 0, 0, NULL, NULL, NULL)," &
         "(4, 'B201', 'IPC', '2026-11-20', 'AB00000034', 'CU1', 'IP4', NULL, 700, 700, 0, 0, '2026-11-15', '2026-12-15', 'AP88')," &
-        "(5, 'B301', 'BIL', '2026-12-05', 'CD00000056', 'CU2', NULL, NULL, 300, 300, 0, 0, NULL, NULL, NULL);"
+        "(5, 'B301', 'BIL', '2026-12-05', 'CD00000056', 'CU2', NULL, NULL, 300, 300, 0, 0, NULL, NULL, NULL);" &
+        "INSERT INTO OP_ADVANCE VALUES (1, 'ADV1', 'AB00000012', '2026-10-01', 'OP advance', 300)," &
+        "(2, 'ADV2', 'AB00000012', '2026-10-15', 'OP advance', 400), (3, 'ADV3', 'AB00000034', '2026-11-16', 'OP advance', 250);"
 
     Public Sub Reset()
         Sql(Seed)

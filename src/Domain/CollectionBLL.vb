@@ -35,8 +35,11 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Query(sql.Append(" ORDER BY b.BILL_DATE, b.BILLNO").ToString(), args.ToArray())
         End Function
 
+        ''' <summary>The patient's OP advances with an amount left; with advanceSlno given, only that advance.</summary>
         Public Function GetOPAdvanceDetails(patientNo As String, advanceSlno As String) As DataTable
-            Throw New NotImplementedException()
+            Dim sql = "SELECT ARSLNO, ADVNO, strftime('%d/%m/%Y', ADV_DATE) AS ADATE, ADESC, AMOUNT FROM OP_ADVANCE WHERE AMOUNT > 0 AND PT_NO = ?"
+            If advanceSlno <> "" Then Return Query(sql & " AND ARSLNO = ?", patientNo, advanceSlno)
+            Return Query(sql & " ORDER BY ADV_DATE, ARSLNO", patientNo)
         End Function
 
         Public Function UpdateCreditCollectionCustomer(dto As CollectionCreditDto) As Boolean
