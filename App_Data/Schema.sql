@@ -30,5 +30,27 @@ CREATE TABLE OP_ADVANCE (
     PT_NO TEXT NOT NULL REFERENCES PATIENT,
     ADV_DATE TEXT NOT NULL,
     ADESC TEXT,
-    AMOUNT DECIMAL NOT NULL
+    ADV_AMOUNT DECIMAL NOT NULL
+);
+
+-- A settlement: a column for each property of CollectionCreditDto (dates as ISO 8601 text).
+CREATE TABLE CREDIT_SETTLEMENT (
+    RCN_SLNO INTEGER PRIMARY KEY,
+    CreditAmt DECIMAL, rcn_BalnaceAmt DECIMAL, rcn_Discount DECIMAL, DiscAuth TEXT, rcn_DACode TEXT,
+    Disccateg TEXT, AdvanOp DECIMAL, Advance DECIMAL, ptNo TEXT, PatName TEXT, cu_Code TEXT,
+    rcn_acAmt DECIMAL, rcd_Date TEXT, billdate TEXT, rcn_Cash DECIMAL, rcn_Cheque DECIMAL, rcn_DD DECIMAL,
+    rcn_Card DECIMAL, rfn_Cash DECIMAL, rfn_Card DECIMAL, rfn_Chk DECIMAL, rfn_DD DECIMAL, rcc_Cancel TEXT,
+    rcn_Finyr TEXT, rcn_UserCode TEXT, rcn_WithDetails TEXT, rcn_DETLENTDATE TEXT, rcn_ExtAmt DECIMAL,
+    rcn_CnCode TEXT, rcn_PendingAmt DECIMAL, rcn_TDS DECIMAL, MultiHospitalCode TEXT, rcn_PhSaletax DECIMAL,
+    rcn_PhCess DECIMAL, rcn_Finish TEXT, rcn_FinalUscode TEXT, rcn_FinlDate TEXT, rcn_EnteredDate TEXT,
+    rpc_Machine TEXT, rpc_OsUscode TEXT, rpc_Module TEXT, rcn_Remarks TEXT, rcc_PatAdvance TEXT,
+    StaffCredit TEXT, rcn_advsettled DECIMAL, rcc_TDSCOLLWITHOUTDETL TEXT, ModuleSlno INTEGER, ModuleS TEXT,
+    UserCode TEXT, IpNo TEXT
+);
+-- What a settlement took from each OP advance; GetOPAdvanceDetails subtracts it.
+CREATE TABLE ADVANCE_ALLOCATION (
+    RCN_SLNO INTEGER NOT NULL REFERENCES CREDIT_SETTLEMENT,
+    ARSLNO INTEGER NOT NULL REFERENCES OP_ADVANCE,
+    OacModule TEXT NOT NULL,
+    oac_Amt DECIMAL NOT NULL
 );

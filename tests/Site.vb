@@ -41,7 +41,7 @@ Public Class Site
     ''' advances, a bill of another customer's patient with no advance, and 3 decimal places.
     ''' </summary>
     Private Const Seed As String =
-        "DELETE FROM OP_ADVANCE; DELETE FROM CREDIT_BILL; DELETE FROM CUSTOMER; DELETE FROM PATIENT;" &
+        "DELETE FROM ADVANCE_ALLOCATION; DELETE FROM CREDIT_SETTLEMENT; DELETE FROM OP_ADVANCE; DELETE FROM CREDIT_BILL; DELETE FROM CUSTOMER; DELETE FROM PATIENT;" &
         "UPDATE HOSPITAL_SETTINGS SET HOSPITAL_DECIMAL = 3;" &
         "INSERT INTO PATIENT VALUES ('AB00000012', 'Asha Menon'), ('AB00000034', 'Binu Thomas'), ('CD00000056', 'Chitra Nair');" &
         "INSERT INTO CUSTOMER VALUES ('CU1', 'Star Health'), ('CU2', 'Care Corp');" &

@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.Text
 Imports Cylaza.Mediware.CAS.Core
+Imports Mono.Data.Sqlite
 
 Namespace Cylaza.Mediware.CAS.Domain
 
@@ -35,15 +36,44 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Query(sql.Append(" ORDER BY b.BILL_DATE, b.BILLNO").ToString(), args.ToArray())
         End Function
 
-        ''' <summary>The patient's OP advances with an amount left; with advanceSlno given, only that advance.</summary>
+        ''' <summary>
+        ''' The patient's OP advances with an amount left after earlier settlements' allocations; with
+        ''' advanceSlno given, only that advance.
+        ''' </summary>
         Public Function GetOPAdvanceDetails(patientNo As String, advanceSlno As String) As DataTable
-            Dim sql = "SELECT ARSLNO, ADVNO, strftime('%d/%m/%Y', ADV_DATE) AS ADATE, ADESC, AMOUNT FROM OP_ADVANCE WHERE AMOUNT > 0 AND PT_NO = ?"
-            If advanceSlno <> "" Then Return Query(sql & " AND ARSLNO = ?", patientNo, advanceSlno)
-            Return Query(sql & " ORDER BY ADV_DATE, ARSLNO", patientNo)
+            Return Query("SELECT a.ARSLNO, a.ADVNO, strftime('%d/%m/%Y', a.ADV_DATE) AS ADATE, a.ADESC, " &
+                         "CAST(a.ADV_AMOUNT - IFNULL(SUM(x.oac_Amt), 0) AS REAL) AS AMOUNT " &
+                         "FROM OP_ADVANCE a LEFT JOIN ADVANCE_ALLOCATION x ON x.ARSLNO = a.ARSLNO " &
+                         "WHERE a.PT_NO = ? AND (? = '' OR a.ARSLNO = ?) GROUP BY a.ARSLNO HAVING AMOUNT > 0 " &
+                         "ORDER BY a.ADV_DATE, a.ARSLNO", patientNo, advanceSlno, advanceSlno)
         End Function
 
+        ''' <summary>
+        ''' Records a settlement in one transaction: its CREDIT_SETTLEMENT row (a column for each property of
+        ''' the dto), an allocation for each advance item, and the bill's new balance, the pending amount.
+        ''' False, with nothing kept, when the bill is not found or a write fails.
+        ''' </summary>
         Public Function UpdateCreditCollectionCustomer(dto As CollectionCreditDto) As Boolean
-            Throw New NotImplementedException()
+            Dim columns = GetType(CollectionCreditDto).GetProperties().Where(Function(p) p.Name <> "ReqAdvanceItem").ToList()
+            Using connection = Open(), transaction = connection.BeginTransaction()
+                Try
+                    If Execute(connection, "UPDATE CREDIT_BILL SET BALANCE = ? WHERE BILL_SLNO = ?", dto.rcn_PendingAmt, dto.ModuleSlno) = 0 Then Return False
+                    Execute(connection, "INSERT INTO CREDIT_SETTLEMENT (" & String.Join(", ", columns.Select(Function(p) p.Name)) & ") VALUES (" &
+                            String.Join(", ", columns.Select(Function(p) "?")) & ")", columns.Select(Function(p) p.GetValue(dto)).ToArray())
+                    Dim settlement As Object
+                    Using lastId = Command(connection, "SELECT last_insert_rowid()")
+                        settlement = lastId.ExecuteScalar()
+                    End Using
+                    For Each item In dto.ReqAdvanceItem
+                        Execute(connection, "INSERT INTO ADVANCE_ALLOCATION (RCN_SLNO, ARSLNO, OacModule, oac_Amt) VALUES (?, ?, ?, ?)",
+                                settlement, item.AdNo, item.OacModule, item.oac_Amt)
+                    Next
+                    transaction.Commit()
+                    Return True
+                Catch ex As SqliteException
+                    Return False
+                End Try
+            End Using
         End Function
 
     End Class

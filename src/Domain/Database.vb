@@ -12,15 +12,27 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return connection
         End Function
 
-        ''' <summary>Runs a query; its ? placeholders take args in order.</summary>
+        ''' <summary>A command whose ? placeholders take args in order.</summary>
+        Function Command(connection As SqliteConnection, sql As String, ParamArray args() As Object) As SqliteCommand
+            Dim result As New SqliteCommand(sql, connection)
+            For Each arg In args
+                result.Parameters.Add(New SqliteParameter With {.Value = arg})
+            Next
+            Return result
+        End Function
+
         Function Query(sql As String, ParamArray args() As Object) As DataTable
-            Using connection = Open(), command As New SqliteCommand(sql, connection), adapter As New SqliteDataAdapter(command)
-                For Each arg In args
-                    command.Parameters.Add(New SqliteParameter With {.Value = arg})
-                Next
+            Using connection = Open(), statement = Command(connection, sql, args), adapter As New SqliteDataAdapter(statement)
                 Dim table As New DataTable
                 adapter.Fill(table)
                 Return table
+            End Using
+        End Function
+
+        ''' <summary>Runs a statement on an open connection; the number of rows it changed.</summary>
+        Function Execute(connection As SqliteConnection, sql As String, ParamArray args() As Object) As Integer
+            Using statement = Command(connection, sql, args)
+                Return statement.ExecuteNonQuery()
             End Using
         End Function
 

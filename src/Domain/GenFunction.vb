@@ -19,8 +19,12 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Date.TryParseExact(text, format, CultureInfo.InvariantCulture, DateTimeStyles.None, value)
         End Function
 
+        ''' <summary>The request's client: the first address in X-Forwarded-For, else the remote address.</summary>
         Public Function GetClientIPAddress() As String
-            Throw New NotImplementedException()
+            Dim request = HttpContext.Current.Request
+            Dim forwarded = request.Headers("X-Forwarded-For")
+            If forwarded <> "" Then Return forwarded.Split(","c)(0).Trim()
+            Return request.UserHostAddress
         End Function
 
     End Class
