@@ -47,6 +47,17 @@ Public Class SaveTests
         Assert.Equal({"15/10/2026 ADV2 OP advance 200"}, browser.Rows("grdDataAdvance").Select(Function(cells) String.Join(" ", cells).Trim()))
     End Sub
 
+    <Fact>
+    Public Sub AWriteThatFailsKeepsNothingAndSaysSo()
+        site.Sql("CREATE TRIGGER RefuseAllocation BEFORE INSERT ON ADVANCE_ALLOCATION BEGIN SELECT RAISE(ABORT, 'refused'); END")
+
+        Save(2, "500", "23")
+
+        Assert.Equal({"Can Not Update..."}, browser.Messages())
+        Assert.Equal(0L, site.Sql("SELECT COUNT(*) FROM CREDIT_SETTLEMENT").Rows(0)(0))
+        Assert.Equal(800D, site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
+    End Sub
+
     <Theory>
     <InlineData(2, "500", "", "", "", "", "Please Select The Advance.")>
     <InlineData(2, "", "23", "", "", "", "Collection Amount Not Entered")>
