@@ -59,12 +59,9 @@ Public Class Site
     End Sub
 
     ''' <summary>Runs SQL against the site's database and returns what it selects.</summary>
-    Public Function Sql(text As String, ParamArray args() As Object) As DataTable
+    Public Function Sql(text As String) As DataTable
         Using connection As New SqliteConnection("Data Source=" & Path.Combine(root, "App_Data", "CAS.db")),
-              command As New SqliteCommand(text, connection), adapter As New SqliteDataAdapter(command)
-            For Each arg In args
-                command.Parameters.Add(New SqliteParameter With {.Value = arg})
-            Next
+              adapter As New SqliteDataAdapter(text, connection)
             Dim table As New DataTable
             adapter.Fill(table)
             Return table
