@@ -156,7 +156,7 @@ Public Class Collection_PendingCreditSettlement
                 Exit Sub
             End If
         Catch ex As Exception
-
+            RunScript("ShowError('Warning','" + System.Web.HttpUtility.JavaScriptStringEncode(ex.Message) + "');")
         End Try
 
     End Sub
