@@ -528,14 +528,14 @@ Public Class Collection_PendingCreditSettlement
                 Exit Sub
             End If
 
-            ' The collection may not exceed the advances summed above, nor the bill's CREDIT. It
-            ' is compared against CREDIT, not BALANCE.
+            ' The collection may not exceed the advances summed above, nor the bill's BALANCE,
+            ' the credit still pending after earlier settlements.
             If _CollAmount > CollectCustmr.Advance Then
                 btSave.Disabled = False
                 RunScript("ShowError('Warning','Entered Amount Is Greater Than The Advance');")
                 Exit Sub
             End If
-            If _CollAmount > CreditAmount Then
+            If _CollAmount > _BalanceAmt Then
                 btSave.Disabled = False
                 RunScript("ShowError('Warning','Entered Amount Is Greater Than The Credit Amount');")
                 Exit Sub

@@ -58,6 +58,17 @@ Public Class SaveTests
         Assert.Equal(800D, site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub ACollectionAboveTheBalanceLeftOfAPartlySettledBillIsRefused()
+        site.Sql("UPDATE CREDIT_BILL SET BALANCE = 300 WHERE BILL_SLNO = 1")
+
+        Save(2, "500", "23")
+
+        Assert.Equal({"Entered Amount Is Greater Than The Credit Amount"}, browser.Messages())
+        Assert.Equal(0L, site.Sql("SELECT COUNT(*) FROM CREDIT_SETTLEMENT").Rows(0)(0))
+        Assert.Equal(300D, site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
+    End Sub
+
     <Theory>
     <InlineData(2, "500", "", "", "", "", "Please Select The Advance.")>
     <InlineData(2, "", "23", "", "", "", "Collection Amount Not Entered")>
