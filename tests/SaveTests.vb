@@ -47,26 +47,18 @@ Public Class SaveTests
         Assert.Equal({"15/10/2026 ADV2 OP advance 200"}, browser.Rows("grdDataAdvance").Select(Function(cells) String.Join(" ", cells).Trim()))
     End Sub
 
-    <Fact>
-    Public Sub AWriteThatFailsKeepsNothingAndSaysSo()
-        site.Sql("CREATE TRIGGER RefuseAllocation BEFORE INSERT ON ADVANCE_ALLOCATION BEGIN SELECT RAISE(ABORT, 'refused'); END")
+    ''' <summary>A write that fails, and a collection above what a partly settled bill still owes.</summary>
+    <Theory>
+    <InlineData("CREATE TRIGGER RefuseAllocation BEFORE INSERT ON ADVANCE_ALLOCATION BEGIN SELECT RAISE(ABORT, 'refused'); END", 800, "Can Not Update...")>
+    <InlineData("UPDATE CREDIT_BILL SET BALANCE = 300 WHERE BILL_SLNO = 1", 300, "Entered Amount Is Greater Than The Credit Amount")>
+    Public Sub ASaveRefusedAfterTheAdvanceChecksKeepsNothingAndSaysWhy(setup As String, balance As Integer, message As String)
+        site.Sql(setup)
 
         Save(2, "500", "23")
 
-        Assert.Equal({"Can Not Update..."}, browser.Messages())
+        Assert.Equal({message}, browser.Messages())
         Assert.Equal(0L, site.Sql("SELECT COUNT(*) FROM CREDIT_SETTLEMENT").Rows(0)(0))
-        Assert.Equal(800D, site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
-    End Sub
-
-    <Fact>
-    Public Sub ACollectionAboveTheBalanceLeftOfAPartlySettledBillIsRefused()
-        site.Sql("UPDATE CREDIT_BILL SET BALANCE = 300 WHERE BILL_SLNO = 1")
-
-        Save(2, "500", "23")
-
-        Assert.Equal({"Entered Amount Is Greater Than The Credit Amount"}, browser.Messages())
-        Assert.Equal(0L, site.Sql("SELECT COUNT(*) FROM CREDIT_SETTLEMENT").Rows(0)(0))
-        Assert.Equal(300D, site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
+        Assert.Equal(CDec(balance), site.Sql("SELECT BALANCE FROM CREDIT_BILL WHERE BILL_SLNO = 1").Rows(0)(0))
     End Sub
 
     <Theory>
