@@ -64,17 +64,14 @@ Public Class Collection_PendingCreditSettlement
     Dim FromDate As Date = Nothing
     Dim ToDate As Date = Nothing
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim _genFunction As New GenFunction
         ' This runs before any other work on every request.
-        _genFunction.CheckSession()
+        _genFun.CheckSession()
 
         ' This runs on every request, postbacks included, so the decimal setting is present before
         ' any handler runs.
         hdnDecimal.Value = CStr(New IndentBLL().GetHospitalSettings().HospitalDecimal)
 
         If Not IsPostBack Then
-
-            hdnDecimal.Value = New IndentBLL().GetHospitalSettings().HospitalDecimal
 
             dgTransactData.Attributes.Add("Style", "Display:none")
             divFooterTools.Visible = False
@@ -211,30 +208,14 @@ Public Class Collection_PendingCreditSettlement
             Try
 
                 Dim hdnToketno As New HtmlInputHidden
-                Dim hdnBilldate As New HtmlInputHidden
                 hdnToketno.Value = e.CommandArgument
                 hdnBillNoBmc.Value = hdnToketno.Value
                 Dim clickedRow As GridViewRow = CType(e.CommandSource, Control).NamingContainer
-                hdnBilldate.Value = CType(clickedRow.FindControl("hdnBillDate"), HtmlInputHidden).Value
 
                 Dim hdnptno As New HtmlInputHidden
-                Dim hdnpatName As New HtmlInputHidden
-                Dim hdncrdtAmt As New HtmlInputHidden
-                Dim hdnBalncAmt As New HtmlInputHidden
-                Dim hdnApprvlfrm As New HtmlInputHidden
-                Dim hdnApprvTo As New HtmlInputHidden
-                Dim hdnApprovlNo As New HtmlInputHidden
 
 
                 hdnptno.Value = CType(clickedRow.FindControl("hdnptno"), HtmlInputHidden).Value
-                hdnpatName.Value = CType(clickedRow.FindControl("hdnpatName"), HtmlInputHidden).Value
-                hdncrdtAmt.Value = CType(clickedRow.FindControl("hdncrdtAmt"), HtmlInputHidden).Value
-                hdnBalncAmt.Value = CType(clickedRow.FindControl("hdnBalncAmt"), HtmlInputHidden).Value
-                hdnApprvlfrm.Value = CType(clickedRow.FindControl("hdnApprvlfrm"), HtmlInputHidden).Value
-                hdnApprvTo.Value = CType(clickedRow.FindControl("hdnApprvTo"), HtmlInputHidden).Value
-                hdnApprovlNo.Value = CType(clickedRow.FindControl("hdnApprovlNo"), HtmlInputHidden).Value
-                Dim TokenNo As String
-                TokenNo = e.CommandArgument
                 If txtFDate.Value <> "" Then
                     If _genFun.ConvertToDate(txtFDate.Value, FromDate, "dd/MM/yyyy") = False Then
                         RunScript("ShowError('Warning','Error in From Date');")
@@ -265,9 +246,7 @@ Public Class Collection_PendingCreditSettlement
                     txtBIllDateFetch.Value = IIf(IsDBNull(_dt.Rows(0)("BILLDATE")), "", _dt.Rows(0)("BILLDATE"))
 
                     txtCreditFetch.Value = IIf(IsDBNull(_dt.Rows(0)("CREDIT")), 0, _dt.Rows(0)("CREDIT"))
-                    txtCreditFetch.Value = txtCreditFetch.Value
                     txtBalanceFetch.Value = IIf(IsDBNull(_dt.Rows(0)("BALANCE")), 0, _dt.Rows(0)("BALANCE"))
-                    txtBalanceFetch.Value = txtBalanceFetch.Value
 
                     Dim x As String
                     x = IIf(IsDBNull(_dt.Rows(0)("TYPE")), "", _dt.Rows(0)("TYPE"))
@@ -306,8 +285,7 @@ Public Class Collection_PendingCreditSettlement
                 divFooterTools.Visible = True
 
                 'fetching Advance Details 
-                Dim _dtOPAdvance As New DataTable
-                _dtOPAdvance = _CollectionBLL.GetOPAdvanceDetails(txtPatNoFetch.Value, "")
+                Dim _dtOPAdvance As DataTable = _CollectionBLL.GetOPAdvanceDetails(txtPatNoFetch.Value, "")
 
 
                 ' Save stays disabled when the patient has no advance, since saving needs at least
@@ -359,7 +337,6 @@ Public Class Collection_PendingCreditSettlement
         ' This local shadows the page field. The Me._CollectionBLL calls below reach the field
         ' instead.
         Dim _CollectionBLL As New CollectionBLL
-        Dim _InsuranceBLL As New InsuranceBLL
         Dim _SettingsBLL As New SettingsBLL
 
         CollectCustmr.CreditAmt = txtCreditFetch.Value
@@ -404,11 +381,9 @@ Public Class Collection_PendingCreditSettlement
                 txtCollectionFetch.Value = "0.00"
             End If
 
-            Dim _CollAmt As Double
             Dim _CrdtAmt As Double
 
 
-            _CollAmt = Convert.ToDouble(txtCollectionFetch.Value)
             ' The running amount still to allocate starts at the collection amount, not the bill's
             ' credit.
             _CrdtAmt = Convert.ToDouble(txtCollectionFetch.Value)
@@ -422,10 +397,9 @@ Public Class Collection_PendingCreditSettlement
                     Dim collAdv As New CollNewOpAdvance
                     Dim _adno As String
                     _adno = CType(grdDataAdvance.Rows(indx).FindControl("hdnAdSlno"), HtmlInputHidden).Value.Trim()
-                    Dim _dtOPAdvance As New DataTable
                     ' Each checked advance is re-read by its serial number, so the amount
                     ' allocated comes from the data source rather than from the grid.
-                    _dtOPAdvance = Me._CollectionBLL.GetOPAdvanceDetails(txtPatNoFetch.Value, _adno)
+                    Dim _dtOPAdvance As DataTable = Me._CollectionBLL.GetOPAdvanceDetails(txtPatNoFetch.Value, _adno)
 
 
                     If _dtOPAdvance.Rows.Count = 0 Then
@@ -450,7 +424,6 @@ Public Class Collection_PendingCreditSettlement
                             _CrdtAmt = _CrdtAmt - availadvance
                         Else
                             collAdv.oac_Amt = _CrdtAmt
-                            _CrdtAmt = availadvance - _CrdtAmt
                             CollectCustmr.ReqAdvanceItem.Add(collAdv)
                             Exit For
                         End If
@@ -512,10 +485,8 @@ Public Class Collection_PendingCreditSettlement
             CollectCustmr.rcn_ExtAmt = 0
             CollectCustmr.rcn_CnCode = ""
 
-            Dim CreditAmount As Double
             Dim _CollAmount As Double
 
-            CreditAmount = Convert.ToDouble(IIf(IsDBNull(_dt.Rows(0)("CREDIT")), 0, _dt.Rows(0)("CREDIT")))
             _CollAmount = Convert.ToDouble(txtCollectionFetch.Value)
 
             ' A blank collection was turned into 0.00 above, so it reaches this check instead of
