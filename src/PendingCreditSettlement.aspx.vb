@@ -207,9 +207,9 @@ Public Class Collection_PendingCreditSettlement
             btnCancel.Visible = True
             Try
 
-                Dim hdnToketno As New HtmlInputHidden
-                hdnToketno.Value = e.CommandArgument
-                hdnBillNoBmc.Value = hdnToketno.Value
+                Dim hdnBillNo As New HtmlInputHidden
+                hdnBillNo.Value = e.CommandArgument
+                hdnBillNoBmc.Value = hdnBillNo.Value
                 Dim clickedRow As GridViewRow = CType(e.CommandSource, Control).NamingContainer
 
                 Dim hdnptno As New HtmlInputHidden
@@ -235,31 +235,31 @@ Public Class Collection_PendingCreditSettlement
                 ' When no patient number was searched, the grid row's patient number is used. The
                 ' bill number narrows the result to the chosen bill.
                 If txtSearchPatientID.Value = "" Then
-                    _dt = _CollectionBLL.GetPendingCreditSettlements("", FromDate, ToDate, hdnptno.Value, drpBIlltype.SelectedValue, hdnToketno.Value)
+                    _dt = _CollectionBLL.GetPendingCreditSettlements("", FromDate, ToDate, hdnptno.Value, drpBIlltype.SelectedValue, hdnBillNo.Value)
                 Else
-                    _dt = _CollectionBLL.GetPendingCreditSettlements("", FromDate, ToDate, txtSearchPatientID.Value, drpBIlltype.SelectedValue, hdnToketno.Value)
+                    _dt = _CollectionBLL.GetPendingCreditSettlements("", FromDate, ToDate, txtSearchPatientID.Value, drpBIlltype.SelectedValue, hdnBillNo.Value)
                 End If
 
                 If Not IsNothing(_dt) AndAlso _dt.Rows.Count > 0 Then
                     txtCustomerFetch.Value = IIf(IsDBNull(_dt.Rows(0)("CUC_NAME")), "", _dt.Rows(0)("CUC_NAME"))
-                    txtBillNoFetch.Value = hdnToketno.Value
+                    txtBillNoFetch.Value = hdnBillNo.Value
                     txtBIllDateFetch.Value = IIf(IsDBNull(_dt.Rows(0)("BILLDATE")), "", _dt.Rows(0)("BILLDATE"))
 
                     txtCreditFetch.Value = IIf(IsDBNull(_dt.Rows(0)("CREDIT")), 0, _dt.Rows(0)("CREDIT"))
                     txtBalanceFetch.Value = IIf(IsDBNull(_dt.Rows(0)("BALANCE")), 0, _dt.Rows(0)("BALANCE"))
 
-                    Dim x As String
-                    x = IIf(IsDBNull(_dt.Rows(0)("TYPE")), "", _dt.Rows(0)("TYPE"))
+                    Dim typeCode As String
+                    typeCode = IIf(IsDBNull(_dt.Rows(0)("TYPE")), "", _dt.Rows(0)("TYPE"))
                     ' A type code not listed here leaves the bill type box unchanged.
-                    If x = "IPC" Then
+                    If typeCode = "IPC" Then
                         txtBillTypFetch.Value = "Discharge Bill"
-                    ElseIf x = "OPR" Then
+                    ElseIf typeCode = "OPR" Then
                         txtBillTypFetch.Value = "OP Receipt"
-                    ElseIf x = "OPC" Then
+                    ElseIf typeCode = "OPC" Then
                         txtBillTypFetch.Value = "OP Consolidate"
-                    ElseIf x = "PBL" Then
+                    ElseIf typeCode = "PBL" Then
                         txtBillTypFetch.Value = "Pharmacy Bill"
-                    ElseIf x = "BIL" Then
+                    ElseIf typeCode = "BIL" Then
                         txtBillTypFetch.Value = "Lab And Gen Bill"
                     End If
 
@@ -381,12 +381,12 @@ Public Class Collection_PendingCreditSettlement
                 txtCollectionFetch.Value = "0.00"
             End If
 
-            Dim _CrdtAmt As Double
+            Dim _RemainingAmt As Double
 
 
             ' The running amount still to allocate starts at the collection amount, not the bill's
             ' credit.
-            _CrdtAmt = Convert.ToDouble(txtCollectionFetch.Value)
+            _RemainingAmt = Convert.ToDouble(txtCollectionFetch.Value)
             Dim advcount As Integer
             advcount = 0
 
@@ -419,11 +419,11 @@ Public Class Collection_PendingCreditSettlement
                         ' is covered. For example, a collection of 500 with checked advances of
                         ' 300 and 400 gives 300 from the first, leaving 200, then 200 from the
                         ' second, and the loop stops there.
-                        If _CrdtAmt > availadvance Then
+                        If _RemainingAmt > availadvance Then
                             collAdv.oac_Amt = availadvance
-                            _CrdtAmt = _CrdtAmt - availadvance
+                            _RemainingAmt = _RemainingAmt - availadvance
                         Else
-                            collAdv.oac_Amt = _CrdtAmt
+                            collAdv.oac_Amt = _RemainingAmt
                             CollectCustmr.ReqAdvanceItem.Add(collAdv)
                             Exit For
                         End If
@@ -540,12 +540,12 @@ Public Class Collection_PendingCreditSettlement
             CollectCustmr.UserCode = Session("UserCode")
             CollectCustmr.IpNo = IIf(IsDBNull(_dt.Rows(0)("IP_NO")), 0, _dt.Rows(0)("IP_NO"))
 
-            Dim ByDefaultCreditCollect As Boolean
+            Dim CreditCollectSaved As Boolean
             ' This is the only write in this handler. Every earlier exit leaves no saved
             ' settlement.
-            ByDefaultCreditCollect = _CollectionBLL.UpdateCreditCollectionCustomer(CollectCustmr)
+            CreditCollectSaved = _CollectionBLL.UpdateCreditCollectionCustomer(CollectCustmr)
 
-            If ByDefaultCreditCollect Then
+            If CreditCollectSaved Then
                 ' Clear leaves the search filters locked and the list as it was.
                 Clear()
                 RunScript("ShowError('Success','Updation Over.');", False)
